@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Net
+Imports TwitterBoy.My
+
+Public Class MainTests
+    Private Shared ReadOnly Record As String = Environment.GetEnvironmentVariable("STANDIN_RECORD")
+
+    <Fact>
+    Public Sub FirstStartWritesDefaultsWelcomesAndOpensSettings()
+        Fresh(showMain:=False)
+        Dim shownLogin As String = Nothing
+        Run(Sub()
+                Dim watch As New Windows.Forms.Timer With {.Interval = 100}
+                AddHandler watch.Tick, Sub()
+                                           If MyProject.Forms.Settings.Visible Then
+                                               watch.Stop()
+                                               shownLogin = MyProject.Forms.Settings.TextBox1.Text
+                                               MyProject.Forms.Main.Close()
+                                           End If
+                                       End Sub
+                watch.Start()
+                GetType(TwitterBoy.Main).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
+                watch.Dispose()
+            End Sub)
+        Assert.Equal({"Thanks for chossing TwitterBoy. Before posting any Twitter, you have to set up all accounts :)"}, Messages)
+        Assert.Equal("Your login name", shownLogin)
+        Dim written As String = File.ReadAllText(SettingsFile)
+        Assert.Contains("<Twitter>" & vbCrLf & vbTab & "<login>Your login name</login>", written.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
+        Assert.Contains("<language>0</language>", written)
+    End Sub
+
+    <Fact>
+    Public Sub TitleCountsCharacters()
+        Fresh(Language(0))
+        Run(Sub()
+                MyProject.Forms.Main.TextBox1.Text = "hello"
+                Assert.Equal("TwitterBoy (5)", MyProject.Forms.Main.Text)
+                MyProject.Forms.Main.TextBox1.Text = ""
+                Assert.Equal("TwitterBoy", MyProject.Forms.Main.Text)
+            End Sub)
+    End Sub
+
+    Private Shared Function Post(ByVal text As String) As String()
+        Dim before As Integer = If(File.Exists(Record), File.ReadAllLines(Record).Length, 0)
+        Run(Sub()
+                MyProject.Forms.Main.TextBox1.Text = text
+                MyProject.Forms.Main.Button1.PerformClick()
+            End Sub)
+        Return If(File.Exists(Record), File.ReadAllLines(Record).Skip(before).ToArray(), {})
+    End Function
+
+    <Fact>
+    Public Sub PostReachesEveryCompleteAccountThenRefusesTheRepeat()
+        Fresh(Account("Twitter", "alice", "pw1") & Account("Buboo", "bob", "pw2") & Account("digu", "carol", "pw3") & Account("Fanfou", "dave", "") & Language(0))
+        Assert.Equal({"twitter.com" & vbTab & "alice" & vbTab & "你好 TwitterBoy",
+                      "api.buboo.tw" & vbTab & "bob" & vbTab & "你好 TwitterBoy[author.example/tb]",
+                      "api.digu.com" & vbTab & "carol" & vbTab & "你好 TwitterBoy"}, Post("你好 TwitterBoy"))
+        Run(Sub() Assert.Equal("[TwitterBoy] All Twittered.", MyProject.Forms.Main.TextBox1.Text))
+        Assert.Empty(Messages)
+
+        Assert.Empty(Post("你好 TwitterBoy"))
+        Assert.Equal({"Twitter doesn't mean Spam. You can not send repeated messages."}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyMessageIsRefused()
+        Fresh(Account("Twitter", "alice", "pw1") & Language(0))
+        Assert.Empty(Post(""))
+        Assert.Equal({"Twitter doesn't mean Spam. You can not send empty message."}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub UnreachableServicesAreNamed()
+        Fresh(Account("Twitter", "alice", "pw1") & Account("Zuosa", "bob", "pw2") & Account("digu", "carol", "pw3") & Language(0))
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
+        Try
+            Post("nobody hears this")
+        Finally
+            WebRequest.DefaultWebProxy = proxy
+        End Try
+        Assert.Equal({"Due to networks settings, TwitterBoy failed:" & vbCrLf & " Twitter" & vbCrLf & " Zuosa" & vbCrLf & " Digu"}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub HomeLinkEndsInOwnMessage()
+        Fresh(Language(0))
+        Run(Sub() Click(MyProject.Forms.Main.LinkLabel1))
+        Assert.Equal({"Sorry, TwitterBoy can not open this link."}, Messages)
+    End Sub
+
+    Public Shared Sub Click(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+End Class
