@@ -25,7 +25,7 @@ Public Class MainTests
         Assert.Equal({"Thanks for chossing TwitterBoy. Before posting any Twitter, you have to set up all accounts :)"}, Messages)
         Assert.Equal("Your login name", shownLogin)
         Dim written As String = File.ReadAllText(SettingsFile)
-        Assert.Contains("<Twitter>" & vbCrLf & vbTab & "<login>Your login name</login>", written.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
+        Assert.Contains("<Twitter>" & vbLf & vbTab & "<login>Your login name</login>", written.Replace(vbCrLf, vbLf))
         Assert.Contains("<language>0</language>", written)
     End Sub
 

@@ -31,7 +31,7 @@ Public Class SettingsTests
                 Assert.False(dialog.Visible)
             End Sub)
         Assert.Equal(Account("Twitter", "alice", "pw1") & Account("digu", "carol", "pw3") & Language(0),
-                     File.ReadAllText(SettingsFile).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf))
+                     File.ReadAllText(SettingsFile).Replace(vbCrLf, vbLf))
     End Sub
 
     <Fact>

@@ -74,10 +74,10 @@ Module Ui
     End Property
 
     Public Function Account(ByVal section As String, ByVal login As String, ByVal password As String) As String
-        Return "<" & section & ">" & vbCrLf & vbTab & "<login>" & login & "</login>" & vbCrLf & vbTab & "<password>" & password & "</password>" & vbCrLf & "</" & section & ">" & vbCrLf
+        Return "<" & section & ">" & vbLf & vbTab & "<login>" & login & "</login>" & vbLf & vbTab & "<password>" & password & "</password>" & vbLf & "</" & section & ">" & vbLf
     End Function
 
     Public Function Language(ByVal index As Integer) As String
-        Return "<TwitterBoy>" & vbCrLf & vbTab & "<language>" & index & "</language>" & vbCrLf & "</TwitterBoy>" & vbCrLf
+        Return "<TwitterBoy>" & vbLf & vbTab & "<language>" & index & "</language>" & vbLf & "</TwitterBoy>" & vbLf
     End Function
 End Module
