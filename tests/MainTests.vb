@@ -85,11 +85,7 @@ Public Class MainTests
     <Fact>
     Public Sub HomeLinkEndsInOwnMessage()
         Fresh(Language(0))
-        Run(Sub() Click(MyProject.Forms.Main.LinkLabel1))
+        Run(Sub() ClickLink(MyProject.Forms.Main.LinkLabel1))
         Assert.Equal({"Sorry, TwitterBoy can not open this link."}, Messages)
-    End Sub
-
-    Public Shared Sub Click(ByVal link As LinkLabel)
-        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 End Class

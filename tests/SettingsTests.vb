@@ -84,7 +84,7 @@ Public Class SettingsTests
         Fresh(Language(0))
         Run(Sub()
                 MyProject.Forms.Main.Button2.PerformClick()
-                MainTests.Click(MyProject.Forms.Settings.LinkLabel1)
+                ClickLink(MyProject.Forms.Settings.LinkLabel1)
             End Sub)
         Assert.Equal({"Unable to open link."}, Messages)
     End Sub

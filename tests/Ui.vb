@@ -73,6 +73,13 @@ Module Ui
         End Get
     End Property
 
+    ''' <summary>
+    ''' Clicks a link the way the mouse does, raising its LinkClicked event.
+    ''' </summary>
+    Public Sub ClickLink(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+    End Sub
+
     Public Function Account(ByVal section As String, ByVal login As String, ByVal password As String) As String
         Return "<" & section & ">" & vbLf & vbTab & "<login>" & login & "</login>" & vbLf & vbTab & "<password>" & password & "</password>" & vbLf & "</" & section & ">" & vbLf
     End Function
