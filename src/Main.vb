@@ -213,7 +213,8 @@ Public Class Main
                 Try
                     strSendingText.open("POST", "http://twitter.com/statuses/update.xml", False, twitterid, twitterpsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + StrUpdate)
+                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Twitter"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Twitter"
                 End Try
@@ -224,7 +225,8 @@ Public Class Main
                 Try
                     strSendingText.open("POST", "http://api.jiwai.de/statuses/update.xml", False, jiwaideid, jiwaidepsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("idPartner=10036" + "&status=" + StrUpdate)
+                    strSendingText.send("idPartner=10036" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Jiwai.de"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Jiwai.de"
                 End Try
@@ -234,7 +236,8 @@ Public Class Main
                 Try
                     strSendingText.open("POST", "http://api.zuosa.com/statuses/update.xml", False, zuosaid, zuosapsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + StrUpdate)
+                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Zuosa"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Zuosa"
                 End Try
@@ -244,7 +247,8 @@ Public Class Main
                 Try
                     strSendingText.open("POST", "http://api.fanfou.com/statuses/update.xml", False, fanfouid, fanfoupsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + StrUpdate)
+                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Fanfou"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Fanfou"
                 End Try
@@ -254,7 +258,8 @@ Public Class Main
                 Try
                     strSendingText.open("POST", "http://api.buboo.tw/update.xml", False, bubooid, buboopsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&message=" + StrUpdate + StrSlogan)
+                    strSendingText.send("source=TwitterBoy" + "&message=" + HttpUtility.UrlEncode(StrUpdate + StrSlogan))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Buboo"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Buboo"
                 End Try
@@ -265,6 +270,7 @@ Public Class Main
                     strSendingText.open("POST", "http://api.digu.com/statuses/update.xml", False, diguid, digupsd)
                     strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
                     strSendingText.send("source=TwitterBoy" + "&content=" + HttpUtility.UrlEncode(StrUpdate))
+                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Digu"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Digu"
                 End Try
@@ -298,22 +304,22 @@ Public Class Main
         Select Case LCase(strSite)
             Case "jiwaide"
                 StrPostSite = "http://api.jiwai.de/statuses/update.xml"
-                StrPostPara = "idPartner=10036" + "&status=" + strTwitter
+                StrPostPara = "idPartner=10036" + "&status=" + HttpUtility.UrlEncode(strTwitter)
             Case "twitter"
                 StrPostSite = "http://twitter.com/statuses/update.xml"
-                StrPostPara = "source=TwitterBoy" + "&status=" + strTwitter
+                StrPostPara = "source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(strTwitter)
             Case "zuosa"
                 StrPostSite = "http://api.zuosa.com/statuses/update.xml"
-                StrPostPara = "source=TwitterBoy" + "&status=" + strTwitter
+                StrPostPara = "source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(strTwitter)
             Case "fanfou"
                 StrPostSite = "http://api.fanfou.com/statuses/update.xml"
-                StrPostPara = "source=TwitterBoy" + "&status=" + strTwitter
+                StrPostPara = "source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(strTwitter)
             Case "digu"
                 StrPostSite = "http://digu.com/api/message_create_xml"
-                StrPostPara = "source=TwitterBoy" + "&status=" + strTwitter
+                StrPostPara = "source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(strTwitter)
             Case "buboo"
                 StrPostSite = "http://api.buboo.tw/update.xml"
-                StrPostPara = "source=TwitterBoy" + "&message=" + strTwitter + StrSlogan
+                StrPostPara = "source=TwitterBoy" + "&message=" + HttpUtility.UrlEncode(strTwitter + StrSlogan)
 
         End Select
         strSendingText = CreateObject("MSXML2.XMLHTTP")
@@ -321,6 +327,7 @@ Public Class Main
             strSendingText.open("POST", StrPostSite, False, strUserID, strUserPSD)
             strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
             strSendingText.send(StrPostPara)
+            If strSendingText.status <> 200 Then strErrMsg = strErrMsg + vbNewLine + " " + strSite
         Catch ex As Exception
             strErrMsg = strErrMsg + vbNewLine + " " + strSite
         End Try

@@ -8,6 +8,7 @@ Imports System.Text
 <ProgId("MSXML2.XMLHTTP")>
 Public Class XMLHTTP
     Dim myRequest As HttpWebRequest
+    Public status As Integer
 
     Public Sub open(ByVal strMethod As String, ByVal strUrl As String, Optional ByVal blnAsync As Boolean = True, Optional ByVal strUser As String = Nothing, Optional ByVal strPassword As String = Nothing)
         myRequest = WebRequest.Create(strUrl)
@@ -25,7 +26,8 @@ Public Class XMLHTTP
         End If
     End Sub
 
-    ' A connection that fails throws, as the component does; an HTTP error status does not.
+    ' A connection that fails throws, as the component does; an HTTP error status does not, and
+    ' is left in status.
     Public Sub send(Optional ByVal strBody As String = "")
         Dim bytBody() As Byte = Encoding.UTF8.GetBytes(strBody)
         myRequest.ContentLength = bytBody.Length
@@ -33,8 +35,11 @@ Public Class XMLHTTP
             stream.Write(bytBody, 0, bytBody.Length)
         End Using
         Try
-            myRequest.GetResponse().Close()
+            Using response As HttpWebResponse = myRequest.GetResponse()
+                status = response.StatusCode
+            End Using
         Catch ex As WebException When ex.Response IsNot Nothing
+            status = CType(ex.Response, HttpWebResponse).StatusCode
             ex.Response.Close()
         End Try
     End Sub

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Net
+Imports System.Threading.Tasks
 Imports TwitterBoy.My
 
 Public Class MainTests
@@ -52,13 +53,13 @@ Public Class MainTests
     <Fact>
     Public Sub PostReachesEveryCompleteAccountThenRefusesTheRepeat()
         Fresh(Account("Twitter", "alice", "pw1") & Account("Buboo", "bob", "pw2") & Account("digu", "carol", "pw3") & Account("Fanfou", "dave", "") & Language(0))
-        Assert.Equal({"twitter.com" & vbTab & "alice" & vbTab & "你好 TwitterBoy",
-                      "api.buboo.tw" & vbTab & "bob" & vbTab & "你好 TwitterBoy[author.example/tb]",
-                      "api.digu.com" & vbTab & "carol" & vbTab & "你好 TwitterBoy"}, Post("你好 TwitterBoy"))
+        Assert.Equal({"twitter.com" & vbTab & "alice" & vbTab & "你好 R&D + 100% TwitterBoy",
+                      "api.buboo.tw" & vbTab & "bob" & vbTab & "你好 R&D + 100% TwitterBoy[author.example/tb]",
+                      "api.digu.com" & vbTab & "carol" & vbTab & "你好 R&D + 100% TwitterBoy"}, Post("你好 R&D + 100% TwitterBoy"))
         Run(Sub() Assert.Equal("[TwitterBoy] All Twittered.", MyProject.Forms.Main.TextBox1.Text))
         Assert.Empty(Messages)
 
-        Assert.Empty(Post("你好 TwitterBoy"))
+        Assert.Empty(Post("你好 R&D + 100% TwitterBoy"))
         Assert.Equal({"Twitter doesn't mean Spam. You can not send repeated messages."}, Messages)
     End Sub
 
@@ -70,8 +71,9 @@ Public Class MainTests
     End Sub
 
     <Fact>
-    Public Sub UnreachableServicesAreNamed()
+    Public Sub UnreachableOrRefusingServicesAreNamed()
         Fresh(Account("Twitter", "alice", "pw1") & Account("Zuosa", "bob", "pw2") & Account("digu", "carol", "pw3") & Language(0))
+        Dim named As String = "Due to networks settings, TwitterBoy failed:" & vbCrLf & " Twitter" & vbCrLf & " Zuosa" & vbCrLf & " Digu"
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
         Try
@@ -79,7 +81,29 @@ Public Class MainTests
         Finally
             WebRequest.DefaultWebProxy = proxy
         End Try
-        Assert.Equal({"Due to networks settings, TwitterBoy failed:" & vbCrLf & " Twitter" & vbCrLf & " Zuosa" & vbCrLf & " Digu"}, Messages)
+        Assert.Equal({named}, Messages)
+
+        ' Services that answer with an error status, as for a wrong password, are named too.
+        Dim port As Integer = New Uri(Environment.GetEnvironmentVariable("http_proxy")).Port + 1
+        Using refusing As New HttpListener()
+            refusing.Prefixes.Add("http://*:" & port & "/")
+            refusing.Start()
+            Dim answering = Task.Run(Sub()
+                                         For i = 1 To 3
+                                             Dim context = refusing.GetContext()
+                                             context.Response.StatusCode = 401
+                                             context.Response.Close()
+                                         Next
+                                     End Sub)
+            WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port)
+            Try
+                Post("wrong passwords")
+            Finally
+                WebRequest.DefaultWebProxy = proxy
+            End Try
+            answering.Wait()
+        End Using
+        Assert.Equal({named, named}, Messages)
     End Sub
 
     <Fact>
