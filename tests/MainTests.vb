@@ -70,17 +70,21 @@ Public Class MainTests
         Assert.Equal({"Twitter doesn't mean Spam. You can not send empty message."}, Messages)
     End Sub
 
+    Private Shared Sub PostThrough(ByVal proxyAddress As String, ByVal text As String)
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy(proxyAddress)
+        Try
+            Post(text)
+        Finally
+            WebRequest.DefaultWebProxy = proxy
+        End Try
+    End Sub
+
     <Fact>
     Public Sub UnreachableOrRefusingServicesAreNamed()
         Fresh(Account("Twitter", "alice", "pw1") & Account("Zuosa", "bob", "pw2") & Account("digu", "carol", "pw3") & Language(0))
         Dim named As String = "Due to networks settings, TwitterBoy failed:" & vbCrLf & " Twitter" & vbCrLf & " Zuosa" & vbCrLf & " Digu"
-        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
-        Try
-            Post("nobody hears this")
-        Finally
-            WebRequest.DefaultWebProxy = proxy
-        End Try
+        PostThrough("http://127.0.0.1:1", "nobody hears this")
         Assert.Equal({named}, Messages)
 
         ' Services that answer with an error status, as for a wrong password, are named too.
@@ -95,12 +99,7 @@ Public Class MainTests
                                              context.Response.Close()
                                          Next
                                      End Sub)
-            WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port)
-            Try
-                Post("wrong passwords")
-            Finally
-                WebRequest.DefaultWebProxy = proxy
-            End Try
+            PostThrough("http://127.0.0.1:" & port, "wrong passwords")
             answering.Wait()
         End Using
         Assert.Equal({named, named}, Messages)
