@@ -203,18 +203,18 @@ Public Class Main
             MsgBox(strTBS01, MsgBoxStyle.OkOnly, strTBS02)
         ElseIf StrUpdate <> strTBS04 And StrLastUpdate <> StrUpdate Then
 
-            Dim strSendingText As Object
+            Dim objXMLHTTP As Object
             'Prepare to send it.
             'Twitter
-            strSendingText = CreateObject("MSXML2.XMLHTTP")
+            objXMLHTTP = CreateObject("MSXML2.XMLHTTP")
 
 
             If twitterid <> "" And twitterpsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://twitter.com/statuses/update.xml", False, twitterid, twitterpsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Twitter"
+                    objXMLHTTP.open("POST", "http://twitter.com/statuses/update.xml", False, twitterid, twitterpsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Twitter"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Twitter"
                 End Try
@@ -223,10 +223,10 @@ Public Class Main
 
             If jiwaideid <> "" And jiwaidepsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://api.jiwai.de/statuses/update.xml", False, jiwaideid, jiwaidepsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("idPartner=10036" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Jiwai.de"
+                    objXMLHTTP.open("POST", "http://api.jiwai.de/statuses/update.xml", False, jiwaideid, jiwaidepsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("idPartner=10036" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Jiwai.de"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Jiwai.de"
                 End Try
@@ -234,10 +234,10 @@ Public Class Main
 
             If zuosaid <> "" And zuosapsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://api.zuosa.com/statuses/update.xml", False, zuosaid, zuosapsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Zuosa"
+                    objXMLHTTP.open("POST", "http://api.zuosa.com/statuses/update.xml", False, zuosaid, zuosapsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Zuosa"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Zuosa"
                 End Try
@@ -245,10 +245,10 @@ Public Class Main
 
             If fanfouid <> "" And fanfoupsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://api.fanfou.com/statuses/update.xml", False, fanfouid, fanfoupsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Fanfou"
+                    objXMLHTTP.open("POST", "http://api.fanfou.com/statuses/update.xml", False, fanfouid, fanfoupsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("source=TwitterBoy" + "&status=" + HttpUtility.UrlEncode(StrUpdate))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Fanfou"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Fanfou"
                 End Try
@@ -256,10 +256,10 @@ Public Class Main
 
             If bubooid <> "" And buboopsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://api.buboo.tw/update.xml", False, bubooid, buboopsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&message=" + HttpUtility.UrlEncode(StrUpdate + StrSlogan))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Buboo"
+                    objXMLHTTP.open("POST", "http://api.buboo.tw/update.xml", False, bubooid, buboopsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("source=TwitterBoy" + "&message=" + HttpUtility.UrlEncode(StrUpdate + StrSlogan))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Buboo"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Buboo"
                 End Try
@@ -267,16 +267,16 @@ Public Class Main
 
             If diguid <> "" And digupsd <> "" Then
                 Try
-                    strSendingText.open("POST", "http://api.digu.com/statuses/update.xml", False, diguid, digupsd)
-                    strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-                    strSendingText.send("source=TwitterBoy" + "&content=" + HttpUtility.UrlEncode(StrUpdate))
-                    If strSendingText.status <> 200 Then strErrMsg += vbNewLine + " Digu"
+                    objXMLHTTP.open("POST", "http://api.digu.com/statuses/update.xml", False, diguid, digupsd)
+                    objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+                    objXMLHTTP.send("source=TwitterBoy" + "&content=" + HttpUtility.UrlEncode(StrUpdate))
+                    If objXMLHTTP.status <> 200 Then strErrMsg += vbNewLine + " Digu"
                 Catch ex As Exception
                     strErrMsg += vbNewLine + " Digu"
                 End Try
             End If
 
-            strSendingText = Nothing
+            objXMLHTTP = Nothing
 
             TextBox1.Text = strTBS04
             StrLastUpdate = StrUpdate
@@ -298,7 +298,7 @@ Public Class Main
     End Sub
 
     Private Sub mySendTwitter(ByVal strSite As String, ByVal strTwitter As String, ByVal strUserID As String, ByVal strUserPSD As String)
-        Dim strSendingText As Object
+        Dim objXMLHTTP As Object
         Dim StrPostSite As String = ""
         Dim StrPostPara As String = ""
         Select Case LCase(strSite)
@@ -322,16 +322,16 @@ Public Class Main
                 StrPostPara = "source=TwitterBoy" + "&message=" + HttpUtility.UrlEncode(strTwitter + StrSlogan)
 
         End Select
-        strSendingText = CreateObject("MSXML2.XMLHTTP")
+        objXMLHTTP = CreateObject("MSXML2.XMLHTTP")
         Try
-            strSendingText.open("POST", StrPostSite, False, strUserID, strUserPSD)
-            strSendingText.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
-            strSendingText.send(StrPostPara)
-            If strSendingText.status <> 200 Then strErrMsg = strErrMsg + vbNewLine + " " + strSite
+            objXMLHTTP.open("POST", StrPostSite, False, strUserID, strUserPSD)
+            objXMLHTTP.setRequestHeader("Content-type", "application/x-www-form-urlencoded")
+            objXMLHTTP.send(StrPostPara)
+            If objXMLHTTP.status <> 200 Then strErrMsg = strErrMsg + vbNewLine + " " + strSite
         Catch ex As Exception
             strErrMsg = strErrMsg + vbNewLine + " " + strSite
         End Try
-        strSendingText = Nothing
+        objXMLHTTP = Nothing
 
     End Sub
 End Class
