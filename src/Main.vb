@@ -111,12 +111,12 @@ Public Class Main
         sw.Close()
     End Sub
 
-    Public Function getBetween(ByVal String0 As String, ByVal String1 As String, ByVal String2 As String)
+    Public Function getBetween(ByVal strText As String, ByVal strStart As String, ByVal strEnd As String)
         Dim int1, int2 As Integer
-        int1 = InStr(String0, String1)
-        int2 = InStr(String0, String2)
+        int1 = InStr(strText, strStart)
+        int2 = InStr(strText, strEnd)
         If int1 * int2 Then
-            getBetween = Mid(String0, int1 + Len(String1), int2 - int1 - Len(String1))
+            getBetween = Mid(strText, int1 + Len(strStart), int2 - int1 - Len(strStart))
         Else
             getBetween = ""
         End If

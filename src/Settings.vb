@@ -283,12 +283,12 @@ Public Class Settings
     End Sub
 
     '----------------------------------------------------------------------------get substring function
-    Function getBetween(ByVal String0 As String, ByVal String1 As String, ByVal String2 As String)
+    Function getBetween(ByVal strText As String, ByVal strStart As String, ByVal strEnd As String)
         Dim p1 As Integer
         Dim p2 As Integer
 
-        p1 = InStr(String0, String1)
-        p2 = InStr(String0, String2)
+        p1 = InStr(strText, strStart)
+        p2 = InStr(strText, strEnd)
 
         ' InStr returns 0 when a marker is absent, so a zero product means either marker is
         ' missing and the result is an empty string. The end marker must occur after the start
@@ -299,7 +299,7 @@ Public Class Settings
             ' InStr is 1-based and finds only the first match. Example: for "<a>xy</a>" with "<a>"
             ' and "</a>", p1 = 1 and p2 = 6, so Mid starts at 1 + 3 = 4 and takes 6 - 1 - 3 = 2
             ' characters, giving "xy".
-            Return Mid(String0, p1 + Len(String1), p2 - p1 - Len(String1))
+            Return Mid(strText, p1 + Len(strStart), p2 - p1 - Len(strStart))
         End If
     End Function
 
